@@ -1,0 +1,6 @@
+Namespace ASP
+    'The application class
+    Public Class global_asax
+        Inherits System.Web.HttpApplication
+    End Class
+End Namespace
