@@ -1,6 +1,8 @@
 Imports System.Net
 Imports System.Net.Http
 Imports System.Text.RegularExpressions
+Imports System.Web.Script.Serialization
+Imports Mono.Data.Sqlite
 
 'Drives the started site as a browser does: sign-in, then the damage page's own postbacks with its form fields
 Public Class SiteClient
@@ -18,18 +20,50 @@ Public Class SiteClient
         Receive(Client.PostAsync(SiteUrl & "/Login.aspx", New FormUrlEncodedContent(New Dictionary(Of String, String) From {{"UserCode", "tester"}, {"HoCode", HoCode}})).Result)
     End Sub
 
-    'Posts the page's form back with the given fields changed; Button is an image button's or a submit button's name
-    Public Sub PostBack(ByVal Fields As Dictionary(Of String, String), Optional ByVal Button As String = Nothing, Optional ByVal EventTarget As String = "")
+    'Types an item into the entry row as the autocomplete fills it from the item lookup, then presses Button (Add by default)
+    Public Sub AddLine(ByVal ItemName As String, ByVal Qty As String, ByVal Remark As String, Optional ByVal Button As String = Nothing)
+        Dim item As Dictionary(Of String, Object) = LookUp(ItemName)
+        PostBack(New Dictionary(Of String, String) From {{FieldName("txtITEMS"), ItemName}, {FieldName("txtITEMactiveList"), ItemName},
+                 {FieldName("txtITEMhideList"), item("ITEMCODE")}, {FieldName("txtstock"), item("LLN_STOCK")},
+                 {FieldName("txtDamageQTY"), Qty}, {FieldName("txtRemarks"), Remark}}, If(Button, FieldName("imgAdd")))
+    End Sub
+
+    'The item of that name from the page's item lookup
+    Public Function LookUp(ByVal ItemName As String) As Dictionary(Of String, Object)
+        Dim json As String = Client.GetStringAsync(SiteUrl & "/Laundry/LaundryItems.ashx?term=" & Uri.EscapeDataString(ItemName)).Result
+        Return New JavaScriptSerializer().Deserialize(Of List(Of Dictionary(Of String, Object)))(json).Single(Function(i) i("ITEMNAME") = ItemName)
+    End Function
+
+    'Records a returned item approved as damaged for that HO in the site's database
+    Public Shared Sub AddApprovedReturn(ByVal HoCode As String, ByVal ItemCode As String, ByVal Qty As Integer)
+        Dim root As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.Directory.Exists(IO.Path.Combine(root.FullName, "site"))
+            root = root.Parent
+        Loop
+        Using con As New SqliteConnection("Data Source=" & IO.Path.Combine(root.FullName, "site", "App_Data", "Laundry.db")), cmd As New SqliteCommand(
+            "INSERT INTO LL_RETURN_DAMAGE SELECT IFNULL(MAX(IRN_SERIAL), 0) + 1, 1, @item, @qty, @ho FROM LL_RETURN_DAMAGE", con)
+            con.Open()
+            cmd.Parameters.AddWithValue("@item", ItemCode)
+            cmd.Parameters.AddWithValue("@qty", Qty)
+            cmd.Parameters.AddWithValue("@ho", HoCode)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    'Posts the page's form back with the given fields changed, as Button does: an image button of a repeater
+    '(its name), a button that posts back by script (cmdSave) or a submit button
+    Public Sub PostBack(ByVal Fields As Dictionary(Of String, String), ByVal Button As String)
         Dim form As Dictionary(Of String, String) = Inputs()
         For Each field In Fields
             form(field.Key) = field.Value
         Next
-        form("__EVENTTARGET") = EventTarget
-        If Button IsNot Nothing AndAlso Button.EndsWith("$") Then
-            form(Button.TrimEnd("$"c)) = "x"
-        ElseIf Button IsNot Nothing Then
+        If Button.Contains("$") Then
             form(Button & ".x") = "5"
             form(Button & ".y") = "5"
+        ElseIf Html.Contains("__doPostBack(&#39;" & Button & "&#39;") Then
+            form("__EVENTTARGET") = Button
+        Else
+            form(Button) = Button
         End If
         Receive(Client.PostAsync(SiteUrl & PagePath, New FormUrlEncodedContent(form)).Result)
     End Sub
