@@ -4,7 +4,6 @@ set -euo pipefail
 cd "$(dirname "$0")"
 PORT=${PORT:-8080}
 FASTCGI_PORT=${FASTCGI_PORT:-9000}
-export MONO_IOMAP=all
 dotnet build src/App.vbproj -nologo -v q
 mkdir -p obj
 cat > obj/nginx.conf <<CONF
