@@ -8,6 +8,7 @@ dotnet build src/App.vbproj -nologo -v q
 mkdir -p obj
 cat > obj/nginx.conf <<CONF
 daemon off;
+user $(id -un) $(id -gn);
 pid $PWD/obj/nginx.pid;
 error_log stderr;
 events {}
