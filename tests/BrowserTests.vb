@@ -88,7 +88,7 @@ Public Class BrowserTests
         Assert.Matches("Towel\s+5", Grid())
         ClickAndWait(Find("input[id*=_imgDelete]"))
         Assert.DoesNotContain("Towel", Grid())
-        Find("#rptItemSelection_txtITEMS").SendKeys("Bed")
+        Pick("#rptItemSelection_txtITEMS", "Bed", "Bed Sheet")
         Find("#rptItemSelection_txtDamageQTY").SendKeys("3")
         Find("#rptItemSelection_txtRemarks").SendKeys("torn")
         Find("input[id$=_imgClear]").Click()
@@ -121,6 +121,7 @@ Public Class BrowserTests
         Assert.Contains(remark, Grid())
         ClickAndWait(Find("#btnSearch"))
         ClickAndWait(Find("#btnClose"))
-        Assert.NotNull(Find("#rptItemSelection_txtITEMS"))
+        AddLine("lank", "Blanket", "1")
+        Assert.Contains("Blanket", Grid())
     End Sub
 End Class
