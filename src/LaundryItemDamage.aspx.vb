@@ -540,6 +540,7 @@ Public Class Laundry_LaundryItemDamage
                 Dim myButtonEventArgs As New CommandEventArgs(myIButton.CommandName, myIButton.CommandArgument)
                 Dim myRepeaterEventArgs As New RepeaterCommandEventArgs(rptItemSelection.Controls(rptItemSelection.Controls.Count - 1), myIButton, myButtonEventArgs)
                 rptItemSelection_ItemCommand(myIButton, myRepeaterEventArgs)
+                If ViewState("Added") <> "Y" Then Return False
             End If
 
             With rptItemSelection
@@ -575,7 +576,7 @@ Public Class Laundry_LaundryItemDamage
                 RunScript("ShowError('Warning','No Data to Save.');")
             End If
 
-            If Val(hidslnocancel.Value) > 0 Then
+            If Val(hidslnocancel.Value) > 0 AndAlso (Rtn OrElse rptItemSelection.Items.Count = 0) Then
                 Rtn = PBll.CancelDamageItmes(Val(hidslnocancel.Value))
             End If
 

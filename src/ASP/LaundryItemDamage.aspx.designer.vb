@@ -756,7 +756,7 @@ Namespace ASP
         Public Sub __DataBind__control41(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, System.Convert.ToString(IIf(Not IsDBNull(container.DataItem("Typ")), IIf(container.DataItem("Typ") = "D", "style='display:none'", ""), ""), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, System.Convert.ToString(If(Not IsDBNull(container.DataItem("Typ")), IIf(container.DataItem("Typ") = "D", "style='display:none'", ""), ""), CultureInfo.CurrentCulture))
         End Sub
 
         <DebuggerNonUserCode()> _
