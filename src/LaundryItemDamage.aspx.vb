@@ -233,7 +233,7 @@ Public Class Laundry_LaundryItemDamage
         If addScriptTag Then
             Script = "$(document).ready(function() {   " + Script + "});"
         End If
-        ScriptManager.RegisterClientScriptBlock(DirectCast(Me, Page), Me.GetType(), DateTime.Now.ToString("yyyyMMddHHmmss") & CStr(Rnd(1500)), Script, True)
+        ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), DateTime.Now.ToString("yyyyMMddHHmmss") & CStr(Rnd(1500)), Script, True)
     End Sub
     Protected Sub rptItemSelection_ItemCommand(source As Object, e As RepeaterCommandEventArgs) Handles rptItemSelection.ItemCommand
         Try

@@ -111,9 +111,8 @@ Namespace ASP
         <DebuggerNonUserCode()> _
         Private Function __BuildControl__control2() As HtmlHead
             Dim ctrl As New HtmlHead("head")
-            Dim title As HtmlTitle = Me.__BuildControl__control3()
             Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-            parser.AddParsedSubObject(title)
+            parser.AddParsedSubObject(Me.__BuildControl__control3())
             parser.AddParsedSubObject(Me.__BuildControl__control4())
             parser.AddParsedSubObject(Me.__BuildControl__control5())
             parser.AddParsedSubObject(Me.__BuildControl__control6())
@@ -373,9 +372,8 @@ Namespace ASP
 
         <DebuggerNonUserCode()> _
         Private Sub __BuildControl__control16(ByVal __ctrl As Control)
-            Dim literal As DataBoundLiteralControl = Me.__BuildControl__control17()
             Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-            parser.AddParsedSubObject(literal)
+            parser.AddParsedSubObject(Me.__BuildControl__control17())
             parser.AddParsedSubObject(Me.__BuildControl__control18())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(16273, 265, True))
             parser.AddParsedSubObject(Me.__BuildControl__control19())
@@ -426,8 +424,7 @@ Namespace ASP
 
         <DebuggerNonUserCode()> _
         Private Sub __BuildControl__control13(ByVal __ctrl As HtmlTableCellCollection)
-            Dim cell As HtmlTableCell = Me.__BuildControl__control14()
-            __ctrl.Add(cell)
+            __ctrl.Add(Me.__BuildControl__control14())
         End Sub
 
         <DebuggerNonUserCode()> _
@@ -819,9 +816,8 @@ Namespace ASP
 
         <DebuggerNonUserCode()> _
         Private Sub __BuildControl__control23(ByVal __ctrl As Control)
-            Dim literal As DataBoundLiteralControl = Me.__BuildControl__control24()
             Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-            parser.AddParsedSubObject(literal)
+            parser.AddParsedSubObject(Me.__BuildControl__control24())
             parser.AddParsedSubObject(Me.__BuildControl__control25())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td  style=""text-align: left;"">" & vbCrLf & "                                           " & vbCrLf & "                                                "))
             parser.AddParsedSubObject(Me.__BuildControl__control26())
