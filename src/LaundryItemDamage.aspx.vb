@@ -85,7 +85,6 @@ Public Class Laundry_LaundryItemDamage
     End Sub
     Sub GetApprovedItems()
         Dim LaundryBLL As New LaundryBLL
-        Dim Slno As Integer = 0
 
         Dim DTD As Data.DataTable = LaundryBLL.GetApprovedItemsForDamageEntry(Session("HoCode"))
 
@@ -243,8 +242,6 @@ Public Class Laundry_LaundryItemDamage
             Dim dt As New DataTable
 
             Dim Slno As Integer = 0
-            Dim SAVED As Integer = 0
-            Dim BlnAdded As Boolean = False
 
             dt.Columns.Add("SLno")
             dt.Columns.Add("ITEMCODE")
@@ -315,7 +312,6 @@ Public Class Laundry_LaundryItemDamage
                                 dr("IRN_LIST_SERIAL") = 0
                                 dr("Typ") = ""
                             End If
-                            SAVED = CType(dr("SLno"), Integer)
                             dt.Rows.Add(dr)
 
                         Next
@@ -365,7 +361,6 @@ Public Class Laundry_LaundryItemDamage
                         dr("Typ") = ""
                     End If
 
-                    SAVED = CType(dr("SLno"), Integer)
                     If dt.Select("ITEMCODE='" & CType(myFooterItem.FindControl("txtITEMhideList"), HtmlInputHidden).Value & "'").Count = 0 Then
                         dt.Rows.Add(dr)
                     End If
@@ -390,7 +385,6 @@ Public Class Laundry_LaundryItemDamage
                             If CType(.Items(i).FindControl("hdnoldslno"), HtmlInputHidden).Value <> "" Then
                                 hidslnocancel.Value = CType(.Items(i).FindControl("hdnoldslno"), HtmlInputHidden).Value
                             End If
-                            Dim Slnocheck As String = e.CommandArgument
                             If e.CommandArgument <> CType(.Items(i).FindControl("hidSLno"), HtmlInputHidden).Value Then
                                 dr = dt.NewRow
                                 Slno = Slno + 1
@@ -440,7 +434,6 @@ Public Class Laundry_LaundryItemDamage
                     rptItemSelection.DataBind()
                 Case "EditRow"
                     hdnMode.Value = "E"
-                    Dim LaundryBLL As New LaundryBLL
 
                     'Populate the form
                     With rptItemSelection
@@ -529,10 +522,8 @@ Public Class Laundry_LaundryItemDamage
             Dim pdt As New LLDamageEntryDto
             Dim PBll As New LaundryBLL
             Dim genFun As New GenFunction
-            Dim dtb As New DataTable
             Dim pdto As List(Of LLDamageEntrylist) = New List(Of LLDamageEntrylist)
             Dim Rtn As Boolean = False
-            Dim BlnNoData As Boolean = False
             Dim PDTList As LLDamageEntrylist
 
             If CType(rptItemSelection.Controls(rptItemSelection.Controls.Count - 1).Controls(0).FindControl("txtITEMS"), TextBox).Text <> "" Then
